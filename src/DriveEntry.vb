@@ -1,0 +1,71 @@
+Imports System.IO
+Partial Public Class DriveEntry
+    Inherits System.Windows.Forms.Form
+
+    <STAThread()> _
+    Public Shared Sub Main()
+        Application.Run(New DriveEntry)
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    Private Sub btnSetDrive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetDrive.Click
+        ' Only empty or numeric input is rejected; any other text is saved as typed.
+        If txtDrive.Text = "" Or IsNumeric(txtDrive.Text) Then
+            MessageBox.Show("Please type a drive letter in the textbox, or check if you have made any errors.", "Halo Mod Installer v2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            Dim strDd As New StreamWriter(strDriveLocation)
+            strDd.WriteLine()
+            strDd.Close()
+            Dim strDriveD As New StreamWriter(strDriveLocation)
+            strDrive = txtDrive.Text
+            strDriveD.WriteLine(strDrive)
+            strDriveD.Close()
+            ' With blnOpen False, this window hides and closes only after Form1 returns.
+            If blnOpen = False Then
+                Me.Hide()
+                Dim frmFor1 As New Form1
+                frmFor1.ShowDialog()
+                Me.Close()
+            Else
+                Me.Close()
+            End If
+        End If
+    End Sub
+
+    Private Sub DriveEntry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If blnFirstOpen = False Then
+            ' This relative name resolves against the current directory, not the installer's
+            ' folder.
+            Dim fiDrive As New FileInfo("Do Not Delete.txt")
+            If fiDrive.Exists Then
+                strDriveLocation = fiDrive.FullName
+                blnFirstOpen = True
+            Else
+                MessageBox.Show("Cannot find 'Do Not Delete.txt'. Please make sure it is in the same location as the installer.", "Halo Mod Installer v2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Close()
+                ' Return stops the reader below from opening a path that was never set.
+                Return
+            End If
+        End If
+        Dim strDriveR As New StreamReader(strDriveLocation)
+        txtDrive.Text = strDriveR.ReadLine
+        strDrive = txtDrive.Text
+        strDriveR.Close()
+    End Sub
+
+    Private Sub txtDrive_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDrive.TextChanged
+        Dim strText As String = txtDrive.Text
+        strText = strText.ToUpper
+        ' Assigning Text raises this event again; the second pass changes nothing, so it stops.
+        txtDrive.Text = strText
+    End Sub
+End Class
