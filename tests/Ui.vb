@@ -75,7 +75,7 @@ Public Module Ui
         Assert.Equal(disk, Snapshot())
     End Sub
 
-    Public Function Snapshot() As String
+    Private Function Snapshot() As String
         Return String.Join("|", Directory.GetFileSystemEntries(".").OrderBy(Function(n) n).Select(
             Function(n) n & If(File.Exists(n), "=" & File.ReadAllText(n), "/")))
     End Function
