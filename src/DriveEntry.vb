@@ -43,9 +43,7 @@ Partial Public Class DriveEntry
 
     Private Sub DriveEntry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If blnFirstOpen = False Then
-            ' This relative name resolves against the current directory, not the installer's
-            ' folder.
-            Dim fiDrive As New FileInfo("Do Not Delete.txt")
+            Dim fiDrive As New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Do Not Delete.txt"))
             If fiDrive.Exists Then
                 strDriveLocation = fiDrive.FullName
                 blnFirstOpen = True
@@ -64,8 +62,10 @@ Partial Public Class DriveEntry
 
     Private Sub txtDrive_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDrive.TextChanged
         Dim strText As String = txtDrive.Text
+        Dim intCaret As Integer = txtDrive.SelectionStart
         strText = strText.ToUpper
         ' Assigning Text raises this event again; the second pass changes nothing, so it stops.
         txtDrive.Text = strText
+        txtDrive.SelectionStart = intCaret
     End Sub
 End Class

@@ -11,6 +11,21 @@ Public Class DriveEntryTests
     End Sub
 
     <Fact>
+    Public Sub TypedLettersKeepTheirOrderUpperCased()
+        NewFolder()
+        Dim typed As String = Nothing
+        Click(AddressOf DriveEntry.Main, Sub(window)
+                                             Dim box = CType(window, DriveEntry).txtDrive
+                                             box.Text = ""
+                                             box.SelectedText = "d"
+                                             box.SelectedText = "e"
+                                             typed = box.Text
+                                             window.Close()
+                                         End Sub)
+        Assert.Equal("DE", typed)
+    End Sub
+
+    <Fact>
     Public Sub StartWithoutTheDriveFileShowsItsErrorAndCloses()
         NewFolder(Nothing)
         Dim opened = Click(AddressOf DriveEntry.Main, OK)
@@ -28,7 +43,7 @@ Public Class DriveEntryTests
                                entry.btnSetDrive.PerformClick()
                            End Sub, OK)
         Assert.IsType(Of Form1)(opened(1))
-        Assert.Equal("E", File.ReadAllLines("Do Not Delete.txt")(0))
+        Assert.Equal("E", File.ReadAllLines(DriveFile)(0))
     End Sub
 
     <Theory>
@@ -45,6 +60,6 @@ Public Class DriveEntryTests
                            End Sub, OK)
         Assert.Equal(2, opened.Count)
         Assert.Contains("Please type a drive letter", Message(opened(1)))
-        Assert.Equal("D", File.ReadAllLines("Do Not Delete.txt")(0))
+        Assert.Equal("D", File.ReadAllLines(DriveFile)(0))
     End Sub
 End Class

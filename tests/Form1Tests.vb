@@ -51,7 +51,7 @@ Public Class Form1Tests
                   entry.txtDrive.Text = "d"
                   entry.btnSetDrive.PerformClick()
               End Sub)
-        Assert.Equal("D", File.ReadAllLines("Do Not Delete.txt")(0))
+        Assert.Equal("D", File.ReadAllLines(DriveFile)(0))
         Browse(main, Lay("mod.map"))
         main.radPC.Checked = True
         Click(AddressOf main.btnInstall.PerformClick, OK)

@@ -9,10 +9,13 @@ Public Module Ui
     Public Const Trial As String = "C:\Program Files\Microsoft Games\Halo Trial\maps\"
     Public ReadOnly OK As Action(Of Form) = Sub(window) window.Close()
 
-    ' A new current folder, holding the drive file with this letter unless it is Nothing.
+    Public ReadOnly DriveFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Do Not Delete.txt")
+
+    ' A new current folder, and the drive file beside the program with this letter, or none if Nothing.
     Public Sub NewFolder(Optional drive As String = "C")
         Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
-        If drive IsNot Nothing Then File.WriteAllText("Do Not Delete.txt", drive & vbCrLf)
+        File.Delete(DriveFile)
+        If drive IsNot Nothing Then File.WriteAllText(DriveFile, drive & vbCrLf)
         strDrive = Nothing : blnOpen = False : blnFirstOpen = False : strDriveLocation = Nothing
     End Sub
 
