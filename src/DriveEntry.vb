@@ -22,18 +22,18 @@ Partial Public Class DriveEntry
         If txtDrive.Text = "" Or IsNumeric(txtDrive.Text) Then
             MessageBox.Show("Please type a drive letter in the textbox, or check if you have made any errors.", "Halo Mod Installer v2", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
-            Dim strDd As New StreamWriter(strDriveLocation)
-            strDd.WriteLine()
-            strDd.Close()
-            Dim strDriveD As New StreamWriter(strDriveLocation)
+            Dim swClear As New StreamWriter(strDriveLocation)
+            swClear.WriteLine()
+            swClear.Close()
+            Dim swDrive As New StreamWriter(strDriveLocation)
             strDrive = txtDrive.Text
-            strDriveD.WriteLine(strDrive)
-            strDriveD.Close()
+            swDrive.WriteLine(strDrive)
+            swDrive.Close()
             ' With blnOpen False, this window hides and closes only after Form1 returns.
             If blnOpen = False Then
                 Me.Hide()
-                Dim frmFor1 As New Form1
-                frmFor1.ShowDialog()
+                Dim frmMain As New Form1
+                frmMain.ShowDialog()
                 Me.Close()
             Else
                 Me.Close()
@@ -54,10 +54,10 @@ Partial Public Class DriveEntry
                 Return
             End If
         End If
-        Dim strDriveR As New StreamReader(strDriveLocation)
-        txtDrive.Text = strDriveR.ReadLine
+        Dim srDrive As New StreamReader(strDriveLocation)
+        txtDrive.Text = srDrive.ReadLine
         strDrive = txtDrive.Text
-        strDriveR.Close()
+        srDrive.Close()
     End Sub
 
     Private Sub txtDrive_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDrive.TextChanged
