@@ -61,11 +61,9 @@ Partial Public Class DriveEntry
     End Sub
 
     Private Sub txtDrive_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDrive.TextChanged
-        Dim strText As String = txtDrive.Text
         Dim intCaret As Integer = txtDrive.SelectionStart
-        strText = strText.ToUpper
         ' Assigning Text raises this event again; the second pass changes nothing, so it stops.
-        txtDrive.Text = strText
+        txtDrive.Text = txtDrive.Text.ToUpper
         txtDrive.SelectionStart = intCaret
     End Sub
 End Class
